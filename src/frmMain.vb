@@ -216,8 +216,7 @@ Public Class frmMain
         strTimeString &= "."
         strTimeString &= PadInteger(dtNow.Second, 2, True)
         strTimeString &= "."
-        ' Milliseconds are padded on the right, so 7 ms gives "700" and 70 ms gives "700" as well.
-        strTimeString &= PadInteger(dtNow.Millisecond, 3, False)
+        strTimeString &= PadInteger(dtNow.Millisecond, 3, True)
 
         'Build CaptureName
         strCaptureName = strDateString
