@@ -276,8 +276,8 @@ Public Class frmMain
 
         strFileType = ".jpg"
 
-        strImageFilePath = clsSnapITINI.GetString("Settings", "SaveFilesTo", "")
-        strImageFilePath = strImageFilePath & Me.tbSnapshot.Text & strFileType
+        strImageFilePath = clsSnapITINI.GetString("Settings", "SaveTo", "")
+        strImageFilePath = Path.Combine(strImageFilePath, Me.tbSnapshot.Text & strFileType)
 
         ' The JPEG is always written, even when only the note service is chosen. It is removed
         ' afterwards if saving to file is off.
