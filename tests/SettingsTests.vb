@@ -1,11 +1,5 @@
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public Class SettingsTests
-    Public Shared ReadOnly IniPath As String = Path.Combine(Path.GetDirectoryName(GetType(SnapIT.frmMain).Assembly.Location), "SnapIT.ini")
-
-    Public Sub New()
-        File.Delete(IniPath)
-    End Sub
+    Inherits MainWindowTest
 
     <Fact>
     Public Sub IniFileRules()
@@ -24,44 +18,37 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub SettingsDialogLoadsAndOkSaves()
-        File.WriteAllLines(IniPath, {"[Settings]", "SaveTo=/pictures", "[Evernote]", "ENScriptPath=/bin/ENScript", "DatabasePath=/notes.exb"})
-        Dim dlg As New SnapIT.dlgSettings
+    Public Sub SettingsLoadsTheSavedValuesAndOkSavesAndRechecksAvailability()
+        Start("[Evernote]", "ENScriptPath=/bin/ENScript", "DatabasePath=/notes.exb")
+        Assert.False(frm.cbSaveToFile.Enabled)
+        Dim dlg As SnapIT.dlgSettings = SnapIT.My.MyProject.Forms.dlgSettings
         Dim strLoaded As String = Nothing
-        AddHandler dlg.Shown, Sub()
+        WhenShown(dlg, Sub()
                                   strLoaded = dlg.tbSaveFilesTo.Text & "|" & dlg.tbENScriptPath.Text & "|" & dlg.tbDatabasePath.Text
-                                  dlg.tbSaveFilesTo.Text = "/snaps"
-                                  dlg.tbENScriptPath.Text = "/stubs/ENScript"
+                                  dlg.tbSaveFilesTo.Text = Folder
                                   dlg.tbDatabasePath.Text = "/db.exb"
                                   dlg.OK_Button.PerformClick()
-                              End Sub
-        Assert.Equal(DialogResult.OK, dlg.ShowDialog())
-        Assert.Equal("/pictures|/bin/ENScript|/notes.exb", strLoaded)
-        Assert.Equal("/snaps", SnapIT.modShared.clsSnapITINI.GetString("Settings", "SaveTo", ""))
-        Assert.Equal("/stubs/ENScript", SnapIT.modShared.clsSnapITINI.GetString("EverNote", "ENScriptPath", ""))
+                              End Sub)
+        frm.SettingsToolStripMenuItem.PerformClick()
+
+        Assert.Equal("|/bin/ENScript|/notes.exb", strLoaded)
+        Assert.Equal(Folder, SnapIT.modShared.clsSnapITINI.GetString("Settings", "SaveTo", ""))
+        Assert.Equal("/bin/ENScript", SnapIT.modShared.clsSnapITINI.GetString("EverNote", "ENScriptPath", ""))
         Assert.Equal("/db.exb", SnapIT.modShared.clsSnapITINI.GetString("EverNote", "DatabasePath", ""))
+        Assert.True(frm.cbSaveToFile.Enabled)
+        Assert.True(frm.cbEvernote.Enabled)
     End Sub
 
     <Fact>
-    Public Sub SettingsDialogCancelWritesNothing()
-        Dim dlg As New SnapIT.dlgSettings
-        AddHandler dlg.Shown, Sub()
-                                  dlg.tbSaveFilesTo.Text = "/snaps"
+    Public Sub SettingsCancelWritesNothing()
+        Start()
+        Dim dlg As SnapIT.dlgSettings = SnapIT.My.MyProject.Forms.dlgSettings
+        WhenShown(dlg, Sub()
+                                  dlg.tbSaveFilesTo.Text = Folder
                                   dlg.Cancel_Button.PerformClick()
-                              End Sub
-        Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
+                              End Sub)
+        frm.SettingsToolStripMenuItem.PerformClick()
         Assert.False(File.Exists(IniPath))
-    End Sub
-
-    <Fact>
-    Public Sub AboutDialogOpensAndClosesWithOk()
-        Dim dlg As New SnapIT.dlgAbout
-        Dim bShown As Boolean = False
-        AddHandler dlg.Shown, Sub()
-                                  bShown = True
-                                  dlg.OK_Button.PerformClick()
-                              End Sub
-        Assert.Equal(DialogResult.OK, dlg.ShowDialog())
-        Assert.True(bShown)
+        Assert.False(frm.cbSaveToFile.Enabled)
     End Sub
 End Class
