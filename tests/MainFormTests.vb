@@ -1,6 +1,3 @@
-Imports System.Drawing
-Imports System.Globalization
-
 Public Class MainFormTests
     Inherits MainWindowTest
 
