@@ -33,9 +33,9 @@ Public Class MainFormTests
         Dim dlg As SnapIT.dlgAbout = SnapIT.My.MyProject.Forms.dlgAbout
         Dim bShown As Boolean = False
         WhenShown(dlg, Sub()
-                                  bShown = True
-                                  dlg.OK_Button.PerformClick()
-                              End Sub)
+            bShown = True
+            dlg.OK_Button.PerformClick()
+        End Sub)
         frm.AboutToolStripMenuItem.PerformClick()
         Assert.True(bShown)
         Assert.False(dlg.Visible)

@@ -24,11 +24,11 @@ Public Class SettingsTests
         Dim dlg As SnapIT.dlgSettings = SnapIT.My.MyProject.Forms.dlgSettings
         Dim strLoaded As String = Nothing
         WhenShown(dlg, Sub()
-                                  strLoaded = dlg.tbSaveFilesTo.Text & "|" & dlg.tbENScriptPath.Text & "|" & dlg.tbDatabasePath.Text
-                                  dlg.tbSaveFilesTo.Text = Folder
-                                  dlg.tbDatabasePath.Text = "/db.exb"
-                                  dlg.OK_Button.PerformClick()
-                              End Sub)
+            strLoaded = dlg.tbSaveFilesTo.Text & "|" & dlg.tbENScriptPath.Text & "|" & dlg.tbDatabasePath.Text
+            dlg.tbSaveFilesTo.Text = Folder
+            dlg.tbDatabasePath.Text = "/db.exb"
+            dlg.OK_Button.PerformClick()
+        End Sub)
         frm.SettingsToolStripMenuItem.PerformClick()
 
         Assert.Equal("|/bin/ENScript|/notes.exb", strLoaded)
@@ -44,9 +44,9 @@ Public Class SettingsTests
         Start()
         Dim dlg As SnapIT.dlgSettings = SnapIT.My.MyProject.Forms.dlgSettings
         WhenShown(dlg, Sub()
-                                  dlg.tbSaveFilesTo.Text = Folder
-                                  dlg.Cancel_Button.PerformClick()
-                              End Sub)
+            dlg.tbSaveFilesTo.Text = Folder
+            dlg.Cancel_Button.PerformClick()
+        End Sub)
         frm.SettingsToolStripMenuItem.PerformClick()
         Assert.False(File.Exists(IniPath))
         Assert.False(frm.cbSaveToFile.Enabled)
