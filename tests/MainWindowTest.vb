@@ -17,14 +17,13 @@ Public MustInherit Class MainWindowTest
         Directory.CreateDirectory(Folder)
     End Sub
 
-    Protected Function Start(ParamArray strIniLines() As String) As SnapIT.frmMain
+    Protected Sub Start(ParamArray strIniLines() As String)
         If strIniLines.Length > 0 Then File.WriteAllLines(IniPath, strIniLines)
         Environment.SetEnvironmentVariable("SNAPIT_CAMERAS", Camera(Color.Red) & ":" & Camera(Color.Blue))
         frm = New SnapIT.frmMain
         frm.Show()
         Application.DoEvents()
-        Return frm
-    End Function
+    End Sub
 
     Private Shared Function Camera(ByVal clr As Color) As String
         Dim strPath As String = Path.Combine(Folder, "camera-" & clr.Name & ".png")

@@ -5,9 +5,9 @@ Public Class StoreTests
     Private Shared ReadOnly ENScriptPath As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(StoreTests).Assembly.CodeBase).LocalPath), "..", "..", "..", "..", "stubs", "ENScript"))
     Private Shared ReadOnly DatabasePath As String = Path.Combine(Folder, "notes.exb")
 
-    Private Function StartWithEverNote() As SnapIT.frmMain
-        Return Start("[Settings]", "SaveTo=" & Folder, "[EverNote]", "ENScriptPath=" & ENScriptPath, "DatabasePath=" & DatabasePath)
-    End Function
+    Private Sub StartWithEverNote()
+        Start("[Settings]", "SaveTo=" & Folder, "[EverNote]", "ENScriptPath=" & ENScriptPath, "DatabasePath=" & DatabasePath)
+    End Sub
 
     Private Function Jpegs() As String()
         Return Directory.GetFiles(Folder, "*.jpg")
