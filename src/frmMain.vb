@@ -392,8 +392,6 @@ Public Class frmMain
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
-        Dim dlgResult As DialogResult
-
-        dlgResult = dlgAbout.ShowDialog()
+        dlgAbout.ShowDialog()
     End Sub
 End Class
