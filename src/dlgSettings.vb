@@ -72,8 +72,8 @@ Public Class dlgSettings
         ' Like the ENScript button, this starts from the saved setting rather than the text box.
         ofdDatabasePath.FileName = modShared.clsSnapITINI.GetString("EverNote", "DatabasePath", "")
 
-        Dim ofdENScriptPathResult As DialogResult = ofdDatabasePath.ShowDialog()
-        If ofdENScriptPathResult = Windows.Forms.DialogResult.OK Then
+        Dim ofdDatabasePathResult As DialogResult = ofdDatabasePath.ShowDialog()
+        If ofdDatabasePathResult = Windows.Forms.DialogResult.OK Then
             tbDatabasePath.Text = ofdDatabasePath.FileName
         End If
 
