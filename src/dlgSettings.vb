@@ -26,7 +26,7 @@ Public Class dlgSettings
         Me.Close()
     End Sub
 
-    Private Sub frmSettings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgSettings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' A missing key comes back as an empty string, leaving the box blank.
         tbSaveFilesTo.Text = modShared.clsSnapITINI.GetString("Settings", "SaveTo", "")
 
